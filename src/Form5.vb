@@ -1,0 +1,6 @@
+''' <summary>
+''' A plain window: Form1 only reads whether it is Visible.
+''' </summary>
+Public Class Form5
+    Inherits System.Windows.Forms.Form
+End Class
