@@ -96,11 +96,11 @@ Partial Class Form2
         '
         Me.ListBox4.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ListBox4.Name = "ListBox4"
-        Me.ListBox4.Size = New System.Drawing.Size(800, 160)
+        Me.ListBox4.Size = New System.Drawing.Size(860, 160)
         '
         'Form2
         '
-        Me.ClientSize = New System.Drawing.Size(800, 580)
+        Me.ClientSize = New System.Drawing.Size(860, 580)
         Me.Controls.Add(Me.DataGridView2)
         Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.ListBox4)
