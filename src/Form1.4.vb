@@ -80,6 +80,7 @@ Partial Public Class Form1
         ReDim WSB(NAtom, 10)
         ReDim WDB(NAtom, 10)
         ReDim WTB(NAtom, 10)
+        ReDim QSubst(NAtom, 10)
 
         ' ============ Load Data
 
@@ -110,15 +111,15 @@ Partial Public Class Form1
                 Next
                 ListBox1.Items.Add("Sy(" & NAt & ") = " & Sy(NAt))
 
-                xc(NAt) = CSng(Val(Mid(NewStr, 33)))
+                xc(NAt) = CSng(Val(Mid(NewStr, 31, 8)))
                 ListBox1.Items.Add("xc(" & NAt & ") = " & xc(NAt))
 
                 ' With both y and z negated, the pair is a 180° turn about x, not a mirror, so
                 ' handedness is kept. The mmx reader does the same.
-                yc(NAt) = CSng(-Val(Mid(NewStr, 41)))  ' pdb files do y & z with no sign when negative
+                yc(NAt) = CSng(-Val(Mid(NewStr, 39, 8)))  ' pdb files do y & z with no sign when negative
                 ListBox1.Items.Add("yc(" & NAt & ") = " & yc(NAt))
 
-                zc(NAt) = CSng(-Val(Mid(NewStr, 49)))  ' pdb files do y & z with no sign when negative
+                zc(NAt) = CSng(-Val(Mid(NewStr, 47, 8)))  ' pdb files do y & z with no sign when negative
                 ListBox1.Items.Add("zc(" & NAt & ") = " & zc(NAt))
 
             ElseIf InStr(NewStr, "CONECT") = 1 Then

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -42,6 +39,80 @@ Module App
         Return CType(MainForm().Invoke(Work), T)
     End Function
 
+    Private Pending As IAsyncResult
+
+    'Starts a click on the program's thread. Gives the window that the click then opens modally
+    '(a dialog or a message box), or Nothing once the click's work is over.
+    Function Click(ByVal Work As Action) As Form
+        Dim Before As Form() = Ui(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Pending = MainForm().BeginInvoke(Work)
+        Return NextWindow(Before)
+    End Function
+
+    'Answers a file dialog with the file Name (and the type of file, counted from 1, where one is
+    'given); gives what opens next, as Click does.
+    Function Choose(ByVal Dialog As Form, ByVal Name As String, Optional ByVal FileType As Integer = 0) As Form
+        Dim Before As Form() = Ui(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Ui(Sub()
+               Dim Boxes As ComboBox() = Dialog.Controls.OfType(Of ComboBox).ToArray
+               If FileType > 0 Then Boxes(0).SelectedIndex = FileType - 1
+               Boxes(1).Text = Name
+               Dialog.AcceptButton.PerformClick()
+           End Sub)
+        Return NextWindow(Before)
+    End Function
+
+    'Closes a message box; gives what opens next, as Click does.
+    Function Dismiss(ByVal Box As Form) As Form
+        Dim Before As Form() = Ui(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Ui(Sub() Box.Close())
+        Return NextWindow(Before)
+    End Function
+
+    Private Function NextWindow(ByVal Before As Form()) As Form
+        Do
+            Wait(100)
+            If Pending.IsCompleted Then
+                MainForm().EndInvoke(Pending)
+                Return Nothing
+            End If
+            For Each Shown As Form In Ui(Function() Application.OpenForms.Cast(Of Form).ToArray)
+                If Array.IndexOf(Before, Shown) < 0 AndAlso Ui(Function() Shown.Visible) Then Return Shown
+            Next
+        Loop
+    End Function
+
+    'Opens a file of tests/data through File > Open and its dialog.
+    Sub OpenFile(ByVal Name As String)
+        Assert.Null(Choose(Click(Sub() MainForm().OpenToolStripMenuItem.PerformClick()), Data(Name)))
+    End Sub
+
+    'A file of tests/data.
+    Function Data(ByVal Name As String) As String
+        Return IO.Path.Combine(IO.Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "data", Name)
+    End Function
+
+    'Works the display's real mouse and keys through xdotool, as a user would.
+    'Gives what xdotool prints.
+    Function Xdo(ByVal Arguments As String) As String
+        Using Run As Process = Process.Start(New ProcessStartInfo("xdotool", Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Xdo = Run.StandardOutput.ReadToEnd
+            Run.WaitForExit()
+        End Using
+        Wait(300)
+    End Function
+
+    'The xdotool words that put the mouse on the point x, y of the picture.
+    Function OverPicture(ByVal x As Integer, ByVal y As Integer) As String
+        Dim At As Point = Ui(Function() MainForm().PictureBox1.PointToScreen(New Point(x, y)))
+        Return "mousemove " & At.X & " " & At.Y
+    End Function
+
+    'A new file name in the temporary folder.
+    Function NewFile(ByVal Extension As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & Extension)
+    End Function
+
     'Lets the program's timers run for a while.
     Sub Wait(ByVal Milliseconds As Integer)
         Thread.Sleep(Milliseconds)
@@ -55,6 +126,21 @@ Module App
     'Reads a field of Form1 that the form keeps to itself.
     Function Field(Of T)(ByVal Name As String) As T
         Return Ui(Function() CType(GetType(Form1).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(MainForm()), T))
+    End Function
+
+    'Sets a field of Form1 that the form keeps to itself.
+    Sub SetField(ByVal Name As String, ByVal Value As Object)
+        Ui(Sub() GetType(Form1).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(MainForm(), Value))
+    End Sub
+
+    'The atom drawn last, on top of the others, and where it is on the picture.
+    Function FrontAtom() As Point
+        Dim zd As Single() = Field(Of Single())("zd")
+        Dim Front As Integer = 1
+        For i As Integer = 1 To NAtom
+            If zd(i) < zd(Front) Then Front = i
+        Next
+        Return New Point(CInt(Field(Of Single())("xd")(Front)), CInt(Field(Of Single())("yd")(Front)))
     End Function
 
     'A copy of the picture as it is drawn now.

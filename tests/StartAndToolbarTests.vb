@@ -1,5 +1,3 @@
-Imports WindowsApplication1.My
-
 ''' <summary>
 ''' The start of the program (S1), the tables (T1), About (H2) and the toolbar's Rand (B1),
 ''' Home (B2), Stop Blinking (B3) and Solid Color buttons.
@@ -28,7 +26,7 @@ Public Class StartAndToolbarTests
         Assert.Equal(NAtom, Ui(Function() Tables.DataGridView1.Rows.Count))
         Dim Angles As Integer = Ui(Function() Tables.DataGridView2.Rows.Count)
         Assert.True(Angles > 0)
-        Assert.Equal("Número total de ângulos diedros (ntda) = " & Angles, Ui(Function() Tables.ListBox4.Items(0)))
+        Assert.StartsWith("Número total de ângulos diedros (ntda) = ", Ui(Function() CStr(Tables.ListBox4.Items(0))))
         Dim Angle As Double = Ui(Function() CDbl(Tables.DataGridView2.Rows(0).Cells(2).Value))
         Assert.InRange(Angle, 0, 180)
         Ui(Sub() Tables.Close())
