@@ -370,7 +370,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ToolStripButton20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton20.Click
+    Private Sub ToolStripButton20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton20.Click, ToolStripMenuItem7.Click
         ' The two shaded styles differ only in ShadowDiv and ShadowMult. The Aquamarine back
         ' colour marks the active style among the three menu items.
         Sombrear = True
@@ -384,7 +384,7 @@ Partial Public Class Form1
         DisplayStructure()
     End Sub
 
-    Private Sub ToolStripButton21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton21.Click
+    Private Sub ToolStripButton21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton21.Click, ToolStripMenuItem6.Click
         Sombrear = True
         SolidColor = False
         ShadowDiv = 3
@@ -400,7 +400,7 @@ Partial Public Class Form1
     ''' Solid colour uses FazerCoresSolidas instead of DesenhaAtSombrBase. ShadowDiv and ShadowMult
     ''' keep their last values for when shading is chosen again.
     ''' </summary>
-    Private Sub ToolStripButton22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton22.Click
+    Private Sub ToolStripButton22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton22.Click, SolidColorToolStripMenuItem.Click, Button1.Click
         Sombrear = False
         SolidColor = True
         SolidColorToolStripMenuItem.BackColor = Color.Aquamarine
@@ -559,8 +559,11 @@ Partial Public Class Form1
         AboutBox1.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
 
+        DataGridView1.Visible = True
+        Button3.Visible = True
+        ShowXYZ = True
         Zoom(1 / 2)
 
     End Sub

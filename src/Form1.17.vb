@@ -85,4 +85,39 @@ Partial Public Class Form1
         Timer3.Enabled = True
     End Sub
 
+    'Close of the XYZ table: hides it, and DisplayStructure stops filling it.
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        DataGridView1.Visible = False
+        Button3.Visible = False
+        ShowXYZ = False
+    End Sub
+
+    'Options > Extra Gloss 1, Extra Gloss 2 and No Extra Gloss, as in Form6: the spheres are built again.
+    Private Sub ExtraGlossOnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtraGlossOnToolStripMenuItem.Click, ExtraGloss2ToolStripMenuItem.Click, NoExtraGlossToolStripMenuItem.Click
+        ExtraGloss1 = sender Is ExtraGlossOnToolStripMenuItem
+        ExtraGloss2 = sender Is ExtraGloss2ToolStripMenuItem
+        ExtraGlossOnToolStripMenuItem.Checked = ExtraGloss1
+        ExtraGloss2ToolStripMenuItem.Checked = ExtraGloss2
+        NoExtraGlossToolStripMenuItem.Checked = Not (ExtraGloss1 Or ExtraGloss2)
+        DesenhaAtSombrBase()
+        DisplayStructure()
+    End Sub
+
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
+        MsgBox("The Open dialog starts in the folder ""Examples"" beside the program:" & vbCrLf & _
+               IO.Path.Combine(My.Application.Info.DirectoryPath, "Examples") & vbCrLf & vbCrLf & _
+               "Make that folder and put your molecule files (*.dmx, *.pdb, *.mmx, *.sst, *.xyz) in it," & vbCrLf & _
+               "and they are offered first when you open a file.", MsgBoxStyle.Information, "How to install the ""Examples"" folder")
+    End Sub
+
+    'The background labels: the picture takes the colour of the label clicked.
+    Private Sub Label21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label21.Click, Label22.Click, Label23.Click, Label24.Click
+        PictureBox1.BackColor = CType(sender, Label).BackColor
+        DisplayStructure()
+    End Sub
+
+    Private Sub PeriodocTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PeriodocTableToolStripMenuItem.Click
+        Form6.Show()
+    End Sub
+
 End Class

@@ -102,9 +102,9 @@ Module App
         Wait(300)
     End Function
 
-    'The xdotool words that put the mouse on the point x, y of the picture.
-    Function OverPicture(ByVal x As Integer, ByVal y As Integer) As String
-        Dim At As Point = Ui(Function() MainForm().PictureBox1.PointToScreen(New Point(x, y)))
+    'The xdotool words that put the mouse on the point x, y of the picture, or of another control.
+    Function OverPicture(ByVal x As Integer, ByVal y As Integer, Optional ByVal Other As Control = Nothing) As String
+        Dim At As Point = Ui(Function() If(Other, MainForm().PictureBox1).PointToScreen(New Point(x, y)))
         Return "mousemove " & At.X & " " & At.Y
     End Function
 

@@ -20,6 +20,7 @@ Public Class StartAndToolbarTests
     Public Sub T1_DihAnglesOpensFormTwoWithBothTablesFilled()
         Dim f As Form1 = MainForm()
         StopRotation()
+        OpenFile("propene.mmx")
         Ui(Sub() f.ToolStripButton1.PerformClick())
         Dim Tables As Form2 = Ui(Function() MyProject.Forms.Form2)
         Assert.True(Ui(Function() Tables.Visible))
@@ -27,8 +28,10 @@ Public Class StartAndToolbarTests
         Dim Angles As Integer = Ui(Function() Tables.DataGridView2.Rows.Count)
         Assert.True(Angles > 0)
         Assert.StartsWith("Número total de ângulos diedros (ntda) = ", Ui(Function() CStr(Tables.ListBox4.Items(0))))
-        Dim Angle As Double = Ui(Function() CDbl(Tables.DataGridView2.Rows(0).Cells(2).Value))
-        Assert.InRange(Angle, 0, 180)
+        'Atoms in a line or a plane may give NaN, as DihAngleCalc says.
+        Dim Measured As Double() = Ui(Function() Tables.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(2).Value)).Where(Function(a) Not Double.IsNaN(a)).ToArray)
+        Assert.NotEmpty(Measured)
+        Assert.All(Measured, Sub(a) Assert.InRange(a, 0, 180))
         Ui(Sub() Tables.Close())
         Assert.False(Ui(Function() Tables.Visible))
     End Sub
