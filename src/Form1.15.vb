@@ -246,6 +246,8 @@ Partial Public Class Form1
         thetazero = PI / 20
         Randotemp = Rando
         Rando = False
+        ' The steps below close the gap only from xd(1) < xd(2): from the other side half a turn comes first.
+        If xd(1) > xd(2) Then thetazero = PI : RotXY(-1) : thetazero = PI / 20
         Do
             If Abs(xd(1) - xd(2)) < 0.0001 Then
                 thetazero = thetazerotemp

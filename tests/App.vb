@@ -70,8 +70,10 @@ Module App
     End Function
 
     Private Function NextWindow(ByVal Before As Form()) As Form
+        Dim Deadline As Date = Now.AddSeconds(60)
         Do
             Wait(100)
+            If Now > Deadline Then Throw New TimeoutException("The click's work did not end.")
             If Pending.IsCompleted Then
                 MainForm().EndInvoke(Pending)
                 Return Nothing
@@ -80,6 +82,21 @@ Module App
                 If Array.IndexOf(Before, Shown) < 0 AndAlso Ui(Function() Shown.Visible) Then Return Shown
             Next
         Loop
+    End Function
+
+    'Answers an input box with Text; gives what opens next, as Click does.
+    Function Answer(ByVal Box As Form, ByVal Text As String) As Form
+        Dim Before As Form() = Ui(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Ui(Sub()
+               Box.Controls.OfType(Of TextBox).First.Text = Text
+               Box.AcceptButton.PerformClick()
+           End Sub)
+        Return NextWindow(Before)
+    End Function
+
+    'The text of a message box: Mono's MessageBox draws it, and keeps it in msgbox_text.
+    Function MessageText(ByVal Box As Form) As String
+        Return CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box))
     End Function
 
     'Opens a file of tests/data through File > Open and its dialog.
