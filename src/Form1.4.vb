@@ -116,10 +116,10 @@ Partial Public Class Form1
 
                 ' With both y and z negated, the pair is a 180° turn about x, not a mirror, so
                 ' handedness is kept. The mmx reader does the same.
-                yc(NAt) = CSng(-Val(Mid(NewStr, 39, 8)))  ' pdb files do y & z with no sign when negative
+                yc(NAt) = CSng(-Val(Mid(NewStr, 39, 8)))
                 ListBox1.Items.Add("yc(" & NAt & ") = " & yc(NAt))
 
-                zc(NAt) = CSng(-Val(Mid(NewStr, 47, 8)))  ' pdb files do y & z with no sign when negative
+                zc(NAt) = CSng(-Val(Mid(NewStr, 47, 8)))
                 ListBox1.Items.Add("zc(" & NAt & ") = " & zc(NAt))
 
             ElseIf InStr(NewStr, "CONECT") = 1 Then

@@ -12,30 +12,20 @@ Public Class DisplayTests
     End Sub
 
     <Fact>
-    Public Sub D1_NumbersAndBondsPutsNumberedDiscsInPlaceOfTheSpheres()
+    Public Sub D1_D2_NumbersOrSymbolsAndBondsPutLabelledDiscsInPlaceOfTheSpheres()
         Dim f As Form1 = MainForm()
         StopRotation()
         OpenFile("propene.mmx")
-        Ui(Sub() f.NumbersAndBondsToolStripMenuItem.PerformClick())
-        Dim Front As Point = FrontAtom()
-        Dim Pic As Bitmap = Picture()
-        Assert.True(Ui(Function() f.NumbersAndBondsToolStripMenuItem.Checked))
-        Assert.Equal(Color.White.ToArgb, Pic.GetPixel(Front.X, Front.Y - 13).ToArgb)
-        Assert.Contains(Enumerable.Range(-8, 16), Function(d) Pic.GetPixel(Front.X + d, Front.Y).ToArgb = Color.Blue.ToArgb)
-        ShowAtomsAgain()
-    End Sub
-
-    <Fact>
-    Public Sub D2_SymbolsAndBondsPutsTheSymbolsInPlaceOfTheSpheres()
-        Dim f As Form1 = MainForm()
-        StopRotation()
-        OpenFile("propene.mmx")
-        Ui(Sub() f.SymbolsAndBondsToolStripMenuItem1.PerformClick())
-        Dim Front As Point = FrontAtom()
-        Dim Pic As Bitmap = Picture()
-        Assert.True(Ui(Function() f.SymbolsAndBondsToolStripMenuItem1.Checked And Not f.NumbersAndBondsToolStripMenuItem.Checked))
-        Assert.Equal(Color.White.ToArgb, Pic.GetPixel(Front.X, Front.Y - 13).ToArgb)
-        Assert.Contains(Enumerable.Range(-8, 16), Function(d) Pic.GetPixel(Front.X + d, Front.Y).ToArgb = Color.Blue.ToArgb)
+        For Each Item As ToolStripMenuItem In {f.NumbersAndBondsToolStripMenuItem, f.SymbolsAndBondsToolStripMenuItem1}
+            Ui(Sub() Item.PerformClick())
+            Dim Front As Point = FrontAtom()
+            Dim Pic As Bitmap = Picture()
+            Assert.True(Ui(Function() Item.Checked And Not f.ShowAtomsToolStripMenuItem.Checked))
+            Assert.Equal(Color.White.ToArgb, Pic.GetPixel(Front.X, Front.Y - 13).ToArgb)
+            Assert.Contains(Enumerable.Range(-8, 16), Function(d) Pic.GetPixel(Front.X + d, Front.Y).ToArgb = Color.Blue.ToArgb)
+        Next
+        Assert.False(Ui(Function() f.NumbersAndBondsToolStripMenuItem.Checked))
+        Assert.True(Field(Of Boolean)("LigSymb") And Not Field(Of Boolean)("LigNumb"))
         ShowAtomsAgain()
     End Sub
 
