@@ -119,11 +119,14 @@ Module App
         Wait(300)
     End Function
 
-    'The xdotool words that put the mouse on the point x, y of the picture, or of another control.
-    Function OverPicture(ByVal x As Integer, ByVal y As Integer, Optional ByVal Other As Control = Nothing) As String
+    'Brings the main window to the front and puts the mouse on the point x, y of the picture, or
+    'of another control, coming from a pixel beside it so that the control sees it move.
+    Sub MoveOver(ByVal x As Integer, ByVal y As Integer, Optional ByVal Other As Control = Nothing)
         Dim At As Point = Ui(Function() If(Other, MainForm().PictureBox1).PointToScreen(New Point(x, y)))
-        Return "mousemove " & At.X & " " & At.Y
-    End Function
+        Ui(Sub() MainForm().Activate())
+        Xdo("mousemove " & At.X - 1 & " " & At.Y - 1)
+        Xdo("mousemove " & At.X & " " & At.Y)
+    End Sub
 
     'A new file name in the temporary folder.
     Function NewFile(ByVal Extension As String) As String

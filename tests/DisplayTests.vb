@@ -131,7 +131,7 @@ Public Class DisplayTests
            End Sub)
         Assert.Equal(2 * Fitted, Field(Of Single)("MultXYZ"), 3)
         Ui(Sub() f.ToolStripButton11.PerformClick())
-        Xdo(OverPicture(100, 100))
+        MoveOver(100, 100)
         Xdo("click 4")
         Assert.Equal("105 %", Ui(Function() f.ToolStripButton26.Text))
         Assert.Equal(1.05 * Fitted, Field(Of Single)("MultXYZ"), 3)
@@ -143,9 +143,11 @@ Public Class DisplayTests
         StopRotation()
         For Each Button As Integer In New Integer() {1, 3}
             Dim Before As Bitmap = Picture()
-            Xdo(OverPicture(200, 200) & " mousedown " & Button)
-            Xdo(OverPicture(230, 220))
-            Xdo(OverPicture(260, 240) & " mouseup " & Button)
+            MoveOver(200, 200)
+            Xdo("mousedown " & Button)
+            MoveOver(230, 220)
+            MoveOver(260, 240)
+            Xdo("mouseup " & Button)
             Assert.False(SamePicture(Before, Picture()))
         Next
     End Sub

@@ -61,10 +61,12 @@ Public Class MenuTests
     Public Sub B5_BackgroundLabelsColourThePicture()
         Dim f As Form1 = MainForm()
         StopRotation()
-        Xdo(OverPicture(5, 5, f.Label23) & " click 1")
+        MoveOver(5, 5, f.Label23)
+        Xdo("click 1")
         Assert.Equal(Color.Black.ToArgb, Picture().GetPixel(1, 1).ToArgb)
         Wait(500)
-        Xdo(OverPicture(5, 5, f.Label22) & " click 1")
+        MoveOver(5, 5, f.Label22)
+        Xdo("click 1")
         Assert.Equal(Color.White.ToArgb, Picture().GetPixel(1, 1).ToArgb)
     End Sub
 
