@@ -133,6 +133,16 @@ Module App
         Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & Extension)
     End Function
 
+    'Waits until the program has taken in what the display sent it: Done holds, or ten seconds
+    'have passed.
+    Function Eventually(ByVal Done As Func(Of Boolean)) As Boolean
+        Dim Deadline As Date = Now.AddSeconds(10)
+        Do Until Done() Or Now > Deadline
+            Wait(100)
+        Loop
+        Return Done()
+    End Function
+
     'Lets the program's timers run for a while.
     Sub Wait(ByVal Milliseconds As Integer)
         Thread.Sleep(Milliseconds)

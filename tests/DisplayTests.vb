@@ -133,7 +133,7 @@ Public Class DisplayTests
         Ui(Sub() f.ToolStripButton11.PerformClick())
         MoveOver(100, 100)
         Xdo("click 4")
-        Assert.Equal("105 %", Ui(Function() f.ToolStripButton26.Text))
+        Assert.True(Eventually(Function() Ui(Function() f.ToolStripButton26.Text) = "105 %"))
         Assert.Equal(1.05 * Fitted, Field(Of Single)("MultXYZ"), 3)
         Ui(Sub() f.ToolStripButton11.PerformClick())
     End Sub
@@ -148,7 +148,7 @@ Public Class DisplayTests
             MoveOver(230, 220)
             MoveOver(260, 240)
             Xdo("mouseup " & Button)
-            Assert.False(SamePicture(Before, Picture()))
+            Assert.True(Eventually(Function() Not SamePicture(Before, Picture())))
         Next
     End Sub
 End Class

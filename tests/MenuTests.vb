@@ -63,11 +63,11 @@ Public Class MenuTests
         StopRotation()
         MoveOver(5, 5, f.Label23)
         Xdo("click 1")
-        Assert.Equal(Color.Black.ToArgb, Picture().GetPixel(1, 1).ToArgb)
+        Assert.True(Eventually(Function() Picture().GetPixel(1, 1).ToArgb = Color.Black.ToArgb))
         Wait(500)
         MoveOver(5, 5, f.Label22)
         Xdo("click 1")
-        Assert.Equal(Color.White.ToArgb, Picture().GetPixel(1, 1).ToArgb)
+        Assert.True(Eventually(Function() Picture().GetPixel(1, 1).ToArgb = Color.White.ToArgb))
     End Sub
 
     <Fact>
