@@ -143,6 +143,13 @@ Module App
         Return Done()
     End Function
 
+    'Closes the tables window once the window manager has shown it: hidden sooner, its frame may
+    'stay on the screen over the picture.
+    Sub CloseTables()
+        Wait(700)
+        Ui(Sub() MyProject.Forms.Form2.Close())
+    End Sub
+
     'Lets the program's timers run for a while.
     Sub Wait(ByVal Milliseconds As Integer)
         Thread.Sleep(Milliseconds)

@@ -66,7 +66,7 @@ Public Class FileTests
                 Dim Reversed As String = String.Join(" - ", Chain.Split(New String() {" - "}, StringSplitOptions.None).Reverse)
                 Assert.Equal(1, Chains.Count(Function(c) c = Chain Or c = Reversed))
             Next
-            Ui(Sub() MyProject.Forms.Form2.Close())
+            CloseTables()
         Next
     End Sub
 

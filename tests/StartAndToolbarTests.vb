@@ -32,7 +32,7 @@ Public Class StartAndToolbarTests
         Dim Measured As Double() = Ui(Function() Tables.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(2).Value)).Where(Function(a) Not Double.IsNaN(a)).ToArray)
         Assert.NotEmpty(Measured)
         Assert.All(Measured, Sub(a) Assert.InRange(a, 0, 180))
-        Ui(Sub() Tables.Close())
+        CloseTables()
         Assert.False(Ui(Function() Tables.Visible))
     End Sub
 
