@@ -343,6 +343,8 @@ Partial Public Class Form1
             Next
         Next
         ReDim SelAngle(ntda), DhA(ntda)
+        Form2.ListBox4.Items.Clear()
+        Form2.ListBox4.Items.Add("Número total de ângulos diedros (ntda) = " & ntda)
 
         For I = 1 To ntda
             Sa = ""
@@ -352,6 +354,7 @@ Partial Public Class Form1
                 If DS(I, J) < 10 Then Sc = " " & Sc
                 Sa &= Sc
             Next
+            Form2.ListBox4.Items.Add(Sa)
         Next
 
         '4) Depois que retirei os duplicados, podemos calcular o ângulo diedro.

@@ -71,6 +71,22 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub TablesAfterAPdbListThatStructure()
+        Dim f As Form1 = MainForm()
+        StopRotation()
+        OpenFile("propene.mmx")
+        Ui(Sub() f.ToolStripButton1.PerformClick())
+        CloseTables()
+        OpenFile("crotononitrile.pdb")
+        Ui(Sub() f.ToolStripButton1.PerformClick())
+        Dim Tables As Form2 = Ui(Function() MyProject.Forms.Form2)
+        Dim Count As Integer = Ui(Function() Tables.DataGridView2.Rows.Count)
+        Assert.Equal("Número total de ângulos diedros (ntda) = " & Count, Ui(Function() CStr(Tables.ListBox4.Items(0))))
+        Assert.Equal(Count + 1, Ui(Function() Tables.ListBox4.Items.Count))
+        CloseTables()
+    End Sub
+
+    <Fact>
     Public Sub F2_ASavedStructureOpensAgainWithItsAtomsBondsAndColours()
         Dim f As Form1 = MainForm()
         StopRotation()
