@@ -126,6 +126,8 @@ Partial Public Class Form1
                     MainBitmap.Save(myStream, ImageFormat.Png)
                 Case 4
                     MainBitmap.Save(myStream, ImageFormat.Tiff)
+                Case Else
+                    MainBitmap.Save(myStream, ImageFormat.Png)
             End Select
             myStream.Close()
         End If
@@ -139,8 +141,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
-        ' RandoSta keeps the state at entry. ToolStripButton10_Click is run again after saving
-        ' only if Rando was set then and a file name was chosen.
+        ' RandoSta keeps the state at entry. ToolStripButton10_Click is run again after the dialog,
+        ' saved or cancelled, only if Rando was set then.
         Dim RandoSta As Boolean
         RandoSta = Rando
         If Rando = True Then
@@ -151,11 +153,11 @@ Partial Public Class Form1
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog() 'In this line the SaveFileDialog1 win is open by clicking on the "Save" tooltip
         If SaveFileDialog1.FileName <> "" Then
-            SaveFileDialog1.InitialDirectory = SaveFileDialog1.RestoreDirectory
+            SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
             SaveCurrentStructW()
-            If RandoSta = True Then
-                ToolStripButton10_Click(sender, e)
-            End If
+        End If
+        If RandoSta = True Then
+            ToolStripButton10_Click(sender, e)
         End If
     End Sub
 
@@ -272,6 +274,8 @@ Partial Public Class Form1
                     CpyHRBitmap.Save(myStream, ImageFormat.Png)
                 Case 4
                     CpyHRBitmap.Save(myStream, ImageFormat.Tiff)
+                Case Else
+                    CpyHRBitmap.Save(myStream, ImageFormat.Png)
             End Select
             myStream.Close()
         End If

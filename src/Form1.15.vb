@@ -283,9 +283,9 @@ Partial Public Class Form1
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         If SaveFileDialog1.FileName <> "" Then
-            SaveFileDialog1.InitialDirectory = SaveFileDialog1.RestoreDirectory
+            SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
             SaveStructCEI()   'Default - format *.dmx
-            If RandoSalva = True Then ToolStripButton10_Click(sender, e) 'Estrutura voltou a ser randômica (mas parou)
         End If
+        If RandoSalva = True Then ToolStripButton10_Click(sender, e) 'Estrutura voltou a ser randômica (mas parou)
     End Sub
 End Class

@@ -414,11 +414,10 @@ Partial Public Class Form1
         OpenFileDialog1.ShowDialog()
 
         If (Not OpenFileDialog1.FileName = "") Then
-            OpenFileDialog1.InitialDirectory = OpenFileDialog1.RestoreDirectory
+            OpenFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(OpenFileDialog1.FileName)
 
-            ' EndsWith is case sensitive, so a name ending in .DMX or .PDB falls through to
-            ' LerData2.
-            If OpenFileDialog1.FileName.EndsWith(".dmx") Then
+            ' The extension is matched in any case, so .DMX and .PDB find their readers too.
+            If LCase(OpenFileDialog1.FileName).EndsWith(".dmx") Then
                 FromPDB = False
                 OpenMydmx2()
                 FromDmx = True
@@ -430,7 +429,7 @@ Partial Public Class Form1
                 PreencherTabelas()
                 DisplayStructure()
                 ToolStripButton11_Click(sender, e) 'Não mostra energia ligações
-            ElseIf OpenFileDialog1.FileName.EndsWith(".pdb") Then
+            ElseIf LCase(OpenFileDialog1.FileName).EndsWith(".pdb") Then
                 FromDmx = False
                 ' The .pdb and other branches only read the file and set FileRead; nothing here
                 ' redraws the structure.

@@ -27,10 +27,9 @@ Partial Public Class Form1
             AtSizMult = 0.13
         End If
 
-        ' Each bound starts past the other end of the range, so the first atom in -100..1000
-        ' replaces it.
-        xmax = -100 : ymax = -100 : zmax = -100
-        xmin = 1000 : ymin = 1000 : zmin = 1000
+        ' Each bound starts past the other end of any coordinate, so the first atom replaces it.
+        xmax = -1.0E+30 : ymax = -1.0E+30 : zmax = -1.0E+30
+        xmin = 1.0E+30 : ymin = 1.0E+30 : zmin = 1.0E+30
 
         DataGridView1.Rows.Clear()
         ' One grid row per atom; row i-1 holds atom i.
@@ -57,6 +56,8 @@ Partial Public Class Form1
         maxL = difmaxX
         If difmaxY > maxL Then maxL = difmaxY
         If difmaxZ > maxL Then maxL = difmaxZ
+        ' A single atom, or atoms all at one point, have no span; one unit stands in for it.
+        If maxL = 0 Then maxL = 1
 
         ' This path skips the symbol, radius and picture-index setup below.
         If FromDmx = True Then
@@ -206,8 +207,8 @@ FAZNOVAMENTE:
             AtSizMult = 0.13
         End If
 
-        xmax = -100 : ymax = -100 : zmax = -100
-        xmin = 1000 : ymin = 1000 : zmin = 1000
+        xmax = -1.0E+30 : ymax = -1.0E+30 : zmax = -1.0E+30
+        xmin = 1.0E+30 : ymin = 1.0E+30 : zmin = 1.0E+30
 
 
         DataGridView1.Rows.Clear()
@@ -231,6 +232,7 @@ FAZNOVAMENTE:
         maxL = difmaxX
         If difmaxY > maxL Then maxL = difmaxY
         If difmaxZ > maxL Then maxL = difmaxZ
+        If maxL = 0 Then maxL = 1
 
 
         MultXYZ = 0.7 * PictureBox1.Width / maxL

@@ -170,8 +170,8 @@ Partial Public Class Form1
                     If (DefW <= DefA) And ShowAt = True Then '2
                         y1 = Sqrt((MX1 - X) ^ 2 + (DefA - DefW) ^ 2)
                         ' ang1 is set to this literal only when the neighbour shares this atom's x
-                        ' and z. The check below treats the literal as that case and puts the
-                        ' start at Yk + Rad.
+                        ' and z. The check below treats the literal as that case and moves the
+                        ' start by Rad straight up or down toward the neighbour.
                         If y1 = 0 Then
                             ang1 = 0.7853981633974475
                         Else
@@ -179,7 +179,7 @@ Partial Public Class Form1
                         End If
                         e1 = Yk - (Rad(ZO(IN2)) * Sin(ang1))
                         If ang1 = 0.7853981633974475 Then
-                            e1 = Yk + Rad(ZO(IN2))
+                            e1 = Yk + Rad(ZO(IN2)) * Sign(DefE - Yk)
                         End If
                         If (MX1 - X) = 0 Then
                             ang2 = 0.7853981633974475
@@ -268,11 +268,13 @@ Partial Public Class Form1
                     ' Offset (DefZ, DefN) is DistSep long and perpendicular to the on-screen bond,
                     ' since its dot product with (MX1 - X, DefE - Yk) is zero. For a vertical bond
                     ' ang is 0, so DefZ = -DistSep and DefN = 0. With X=0, Yk=10, MX1=10, DefE=0,
-                    ' ang is 1 and both parts are about -0.71 * DistSep.
+                    ' ang is 1 and both parts are about -0.71 * DistSep. A horizontal bond has no
+                    ' finite ang, and its offset is straight up, DefZ = 0 and DefN = DistSep.
                     ang = (MX1 - X) / (Yk - DefE)
                     DistSep = DistSepDupla
                     DefZ = -Sqrt((DistSep ^ 2) / (1 + ang ^ 2))
                     DefN = DefZ * ang
+                    If Yk = DefE Then DefZ = 0 : DefN = DistSep
                     ' Double bonds are trimmed only by this sphere rule. They get no LWidth inset,
                     ' and with ShowAt off they run centre to centre.
                     If (ShowAt = True AndAlso DefW <= DefA) Then
@@ -284,7 +286,7 @@ Partial Public Class Form1
                         End If
                         e1 = Yk - (Rad(ZO(IN2)) * Sin(ang1))
                         If ang1 = 0.7853981633974475 Then
-                            e1 = Yk + Rad(ZO(IN2))
+                            e1 = Yk + Rad(ZO(IN2)) * Sign(DefE - Yk)
                         End If
                         If (MX1 - X) = 0 Then
                             ang2 = 0.7853981633974475
@@ -364,6 +366,7 @@ Partial Public Class Form1
                     DistSep = DistSepTripla
                     DefZ = -Sqrt((DistSep ^ 2) / (1 + ang ^ 2))
                     DefN = DefZ * ang
+                    If Yk = DefE Then DefZ = 0 : DefN = DistSep
                     If ShowAt = True AndAlso DefW <= DefA Then
                         y1 = Sqrt((MX1 - X) ^ 2 + (DefA - DefW) ^ 2)
                         If y1 = 0 Then
@@ -373,7 +376,7 @@ Partial Public Class Form1
                         End If
                         e1 = Yk - (Rad(ZO(IN2)) * Sin(ang1))
                         If ang1 = 0.7853981633974475 Then
-                            e1 = Yk + Rad(ZO(IN2))
+                            e1 = Yk + Rad(ZO(IN2)) * Sign(DefE - Yk)
                         End If
                         If (MX1 - X) = 0 Then
                             ang2 = 0.7853981633974475

@@ -31,7 +31,8 @@ Partial Public Class Form1
                 ElseIf y < 0 Then
                     theta = 3 * pi / 2
                 Else
-                    GoTo 999
+                    ' An atom on the turning axis stays where it is.
+                    Continue For
                 End If
             End If
             If theta < 0 Then theta = 2 * pi + theta 'eliminating the negative angles
@@ -82,7 +83,8 @@ Partial Public Class Form1
                 ElseIf z < 0 Then
                     theta = 3 * pi / 2
                 Else
-                    GoTo 999
+                    ' An atom on the turning axis stays where it is.
+                    Continue For
                 End If
             End If
             If theta < 0 Then theta = 2 * pi + theta 'eliminating the negative angles
@@ -129,7 +131,8 @@ Partial Public Class Form1
                 ElseIf y < 0 Then
                     theta = 3 * pi / 2
                 Else
-                    GoTo 999
+                    ' An atom on the turning axis stays where it is.
+                    Continue For
                 End If
             End If
             If theta < 0 Then theta = 2 * pi + theta 'eliminating the negative angles

@@ -415,12 +415,13 @@ Partial Public Class Form1
             ' gives the dihedral.
             soma = e2_b + d(2, 3) + e1_b
 
-            dist = Math.Sqrt(d(1, 4) ^ 2 - soma ^ 2)
-            ' Collinear atoms make e1_a or e2_a zero. Rounding can also push the cosine past 1 or
-            ' the Sqrt argument below 0. In each case the result is NaN, not an error.
+            ' In a planar chain rounding can push the Sqrt argument below 0 or the cosine past 1, so
+            ' both are held to their range. Collinear atoms make e1_a or e2_a zero, and the result
+            ' is NaN, not an error.
+            dist = Math.Sqrt(Math.Max(0, d(1, 4) ^ 2 - soma ^ 2))
             cos_bi = (e1_a ^ 2 + e2_a ^ 2 - dist ^ 2) / (2 * e1_a * e2_a)
 
-            cc2 = Math.Acos(cos_bi)
+            cc2 = Math.Acos(Math.Max(-1, Math.Min(1, cos_bi)))
 
             ' Acos gives 0 to 180 degrees with no sign, so mirror-image conformations get the same
             ' value. Example: unit bonds, 90 degree bond angles and d14 = sqrt 3 give soma = 1,

@@ -26,10 +26,10 @@ Partial Public Class Form1
         SaveFileDialog1.ShowDialog()
         'This if is to avoid crash in  a file saving with "cancel" button. If we cancel, then the returning value of the function "Filename" will be "".
         If SaveFileDialog1.FileName <> "" Then
-            SaveFileDialog1.InitialDirectory = SaveFileDialog1.RestoreDirectory
+            SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
             SaveStruct()
-            If Rand_1 Then ToolStripButton10_Click(sender, e) 'Turns on the random view again
         End If
+        If Rand_1 Then ToolStripButton10_Click(sender, e) 'Turns on the random view again
     End Sub
 
     Sub SaveStruct()
@@ -149,7 +149,7 @@ Partial Public Class Form1
                 Print(1, WTB(NA, j) & ", WTB(" & NA & "," & j & "), 'which substituent (through triple bond)'" & vbNewLine)
             Next
             Print(1, ImgDatIndex(NA) & "ImgDatIndex(" & NA & ")" & vbNewLine)
-            Print(1, Sy(NA))
+            Print(1, Sy(NA) & ", Sy(" & NA & ")" & vbNewLine)
             Print(1, RadOrig(NA) & "RadOrig()" & vbNewLine)
             Print(1, Rad(NA) & "Rad(" & NA & ") = RadOrig(N) * AtSizMult" & vbNewLine)
             Print(1, vbNewLine)

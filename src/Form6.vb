@@ -686,6 +686,7 @@ Public Class Form6
 
 
         DrawPicture()
+        DesenharAsBolas()
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
@@ -701,6 +702,7 @@ Public Class Form6
         ToolStripLabel1.Text = PictureBox1.Width
 
         DrawPicture()
+        DesenharAsBolas()
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
@@ -710,6 +712,7 @@ Public Class Form6
         PictureBox1.Dock = DockStyle.Fill
 
         DrawPicture()
+        DesenharAsBolas()
     End Sub
 
     Private Sub SharpShadowToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SharpShadowToolStripMenuItem1.Click

@@ -128,7 +128,8 @@ Module App
         Xdo("mousemove " & At.X & " " & At.Y)
     End Sub
 
-    'A new file name in the temporary folder.
+    'A new file name in the temporary folder. Pictures are deleted once read: Mono's file dialog
+    'makes thumbnails of the pictures it lists on a thread that fails once the dialog has closed.
     Function NewFile(ByVal Extension As String) As String
         Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & Extension)
     End Function

@@ -139,8 +139,36 @@ Public Class DisplayTests
     End Sub
 
     <Fact>
+    Public Sub HorizontalDoubleAndTripleBondsKeepTheirSideLines()
+        StopRotation()
+        For Each Name As String In New String() {"allene.pdb", "ethyne.pdb"}
+            OpenFile(Name)
+            Dim xd As Single() = Field(Of Single())("xd"), yd As Single() = Field(Of Single())("yd")
+            Assert.Equal(yd(1), yd(2))
+            Dim Side As Integer = If(Name = "allene.pdb", DistSepDupla, DistSepTripla)
+            Dim Drawn As Bitmap = Picture()
+            For Each y As Single In New Single() {yd(1) - Side, yd(1) + Side}
+                Assert.NotEqual(Color.White.ToArgb, Drawn.GetPixel(CInt((xd(1) + xd(2)) / 2), CInt(y)).ToArgb)
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ASingleAtomIsDrawnAtTheCentre()
+        Dim f As Form1 = MainForm()
+        StopRotation()
+        Dim Name As String = NewFile(".pdb")
+        IO.File.WriteAllText(Name, "HETATM    1 CL   UNK     1       1.000   2.000   3.000  1.00  0.00          CL" & vbLf)
+        Assert.Null(Choose(Click(Sub() f.OpenToolStripMenuItem.PerformClick()), Name))
+        Dim Middle As Single = Ui(Function() f.PictureBox1.Width / 2.0F)
+        Assert.Equal(Middle, Field(Of Single())("xd")(1), 2)
+        Assert.Equal(Middle, Field(Of Single())("yd")(1), 2)
+    End Sub
+
+    <Fact>
     Public Sub B4_LeftAndRightDragTurnTheMolecule()
         StopRotation()
+        OpenFile("propene.mmx")
         For Each Button As Integer In New Integer() {1, 3}
             Dim Before As Bitmap = Picture()
             MoveOver(200, 200)

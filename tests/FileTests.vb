@@ -41,6 +41,36 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub PdbSerialIsItsOwnColumnsAndConectMayGoOnInANextLine()
+        OpenFile("allene.pdb")
+        Assert.Equal(7, NAtom)
+        Assert.Equal({-1.87F, -0.93F}, {xc(4), yc(4)})
+        Assert.Equal({2, 1, 3}, {NDB(2), WDB(2, 1), WDB(2, 2)})
+    End Sub
+
+    <Fact>
+    Public Sub AnUpperCaseExtensionFindsItsReader()
+        Dim Name As String = NewFile(".DMX")
+        IO.File.Copy(Data("propene.dmx"), Name)
+        Assert.Null(Choose(Click(Sub() MainForm().OpenToolStripMenuItem.PerformClick()), Name))
+        Assert.Equal(9, NAtom)
+        Assert.Equal("C", Sy(1))
+    End Sub
+
+    <Fact>
+    Public Sub AFileThatEndsEarlyIsClosedForTheNextOpen()
+        StopRotation()
+        For Each Source As String In New String() {"propene.dmx", "propene.mmx"}
+            Dim Name As String = NewFile(IO.Path.GetExtension(Source))
+            IO.File.WriteAllLines(Name, IO.File.ReadAllLines(Data(Source)).Take(3))
+            Dim Dialog As Form = Click(Sub() MainForm().OpenToolStripMenuItem.PerformClick())
+            Assert.ThrowsAny(Of Exception)(Function() Choose(Dialog, Name))
+        Next
+        OpenFile("propene.mmx")
+        Assert.Equal(9, NAtom)
+    End Sub
+
+    <Fact>
     Public Sub MmxReadsTwoAtomsALineAndTheirExtraBonds()
         OpenFile("propene.mmx")
         Assert.Equal({"C", "C", "C", "H"}, Sy.Skip(1).Take(4).ToArray)
@@ -68,6 +98,18 @@ Public Class FileTests
             Next
             CloseTables()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub PlanarChainsGetTheirDihedral()
+        Dim f As Form1 = MainForm()
+        StopRotation()
+        OpenFile("propene.mmx")
+        Ui(Sub() f.ToolStripButton1.PerformClick())
+        Dim Angles As Double() = Ui(Function() MyProject.Forms.Form2.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(2).Value)).ToArray)
+        Assert.DoesNotContain(Angles, Function(a) Double.IsNaN(a))
+        Assert.Contains(180.0, Angles)
+        CloseTables()
     End Sub
 
     <Fact>
@@ -108,6 +150,16 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub F2_ACancelledSaveKeepsTheRotation()
+        Dim f As Form1 = MainForm()
+        StopRotation()
+        Ui(Sub() f.ToolStripButton10.PerformClick())
+        Assert.Null(Dismiss(Click(Sub() f.SaveToolStripMenuItem.PerformClick())))
+        Assert.True(Field(Of Boolean)("Rando") And Ui(Function() f.Timer2.Enabled))
+        StopRotation()
+    End Sub
+
+    <Fact>
     Public Sub F3_TheCurrentPositionIsSavedTurned()
         Dim f As Form1 = MainForm()
         StopRotation()
@@ -132,14 +184,16 @@ Public Class FileTests
     Public Sub F5_SavePictureWritesTheFourFormats()
         Dim f As Form1 = MainForm()
         StopRotation()
-        Dim Formats As ImageFormat() = {ImageFormat.Bmp, ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Tiff}
-        For Type As Integer = 1 To 4
+        'All files (type 5) takes png.
+        Dim Formats As ImageFormat() = {ImageFormat.Bmp, ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Tiff, ImageFormat.Png}
+        For Type As Integer = 1 To 5
             Dim Name As String = NewFile(".img")
             Assert.Null(Choose(Click(Sub() f.SavePictureAsToolStripMenuItem.PerformClick()), Name, Type))
             Using Saved As Image = Image.FromFile(Name)
                 Assert.Equal(Formats(Type - 1).Guid, Saved.RawFormat.Guid)
                 Assert.Equal(MainBitmap.Size, Saved.Size)
             End Using
+            IO.File.Delete(Name)
         Next
     End Sub
 
@@ -147,11 +201,14 @@ Public Class FileTests
     Public Sub F6_SaveHighResolutionPictureIs1772Square()
         Dim f As Form1 = MainForm()
         StopRotation()
-        Dim Name As String = NewFile(".png")
-        Assert.Null(Choose(Click(Sub() f.SaveHighResolutionPictureToolStripMenuItem.PerformClick()), Name, 3))
-        Using Saved As Image = Image.FromFile(Name)
-            Assert.Equal(New Size(1772, 1772), Saved.Size)
-        End Using
+        For Each Type As Integer In New Integer() {3, 5}
+            Dim Name As String = NewFile(".png")
+            Assert.Null(Choose(Click(Sub() f.SaveHighResolutionPictureToolStripMenuItem.PerformClick()), Name, Type))
+            Using Saved As Image = Image.FromFile(Name)
+                Assert.Equal(New Size(1772, 1772), Saved.Size)
+            End Using
+            IO.File.Delete(Name)
+        Next
         Assert.Equal(Ui(Function() f.PictureBox1.Size), MainBitmap.Size)
     End Sub
 

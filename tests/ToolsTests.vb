@@ -42,6 +42,25 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub AnAtomOnTheTurningAxisStaysAndTheOthersTurn()
+        Dim f As Form1 = MainForm()
+        StopRotation()
+        OpenFile("allene.pdb")
+        Dim Centre As Single() = {Field(Of Single())("xd")(2), Field(Of Single())("yd")(2), Field(Of Single())("zd")(2)}
+        Dim y4 As Single = Field(Of Single())("yd")(4)
+        Ui(Sub()
+               thetazero = pi / 2
+               f.RotYZ(1)
+           End Sub)
+        Assert.NotEqual(y4, Field(Of Single())("yd")(4))
+        Ui(Sub()
+               f.RotXY(1)
+               f.RotXZ(1)
+           End Sub)
+        Assert.Equal(Centre, {Field(Of Single())("xd")(2), Field(Of Single())("yd")(2), Field(Of Single())("zd")(2)})
+    End Sub
+
+    <Fact>
     Public Sub T5_ArrowsMoveOneStepAndGoOnWhileHeld()
         Dim f As Form1 = MainForm()
         StopRotation()
