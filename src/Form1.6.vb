@@ -449,6 +449,7 @@ Partial Public Class Form1
                     X = X + 3.0!
                 End If
                 MyGraph.DrawString(CInt(ZO(IN2)), hFont35, hBrusOutLine, X, Yk)
+                hFont35.Dispose()
             ElseIf LigSymb = True Then
                 Dim hFont36 As Font
                 hFont36 = New Font("Arial", 12, FontStyle.Bold)
@@ -462,6 +463,7 @@ Partial Public Class Form1
                     X = X + 3.0!
                 End If
                 MyGraph.DrawString(Sy(ZO(IN2)), hFont36, hBrusOutLine, X, Yk)
+                hFont36.Dispose()
             End If
             ' This number is drawn independently of the labels above, at the top-right corner of
             ' the sphere's bounding box.
@@ -471,8 +473,10 @@ Partial Public Class Form1
                 X = xd(ZO(IN2)) + Rad(ZO(IN2))
                 Yk = yd(ZO(IN2)) - Rad(ZO(IN2))
                 MyGraph.DrawString(CStr(CInt(ZO(IN2))), hFont37, hBrusOutLine, X, Yk)
+                hFont37.Dispose()
             End If
         Next
+        MyGraph.Dispose() : hBrushBack.Dispose() : hPenOutLine.Dispose() : hBrusOutLine.Dispose()
         ' The picture box is refreshed after a high-resolution copy as well.
         PictureBox1.Refresh()
     End Sub

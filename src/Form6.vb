@@ -257,9 +257,11 @@ Public Class Form6
                     y = yT(i) + (b - 2 * MarginLeft(i)) / 2
                     br = New SolidBrush(Color.FromArgb(CorDoEl(i).R, CorDoEl(i).G, CorDoEl(i).B))
                     g.FillEllipse(br, x, y, 2 * MarginLeft(i), 2 * MarginLeft(i))
+                    br.Dispose()
                 End If
             Next
         End If
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -461,6 +463,7 @@ Public Class Form6
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(RI, GI, BI)))
         g.DrawArc(myPen, 0, 0, 2 * Raio, 2 * Raio, 180, 90)
+        myPen.Dispose()
 
         Xextra = 3 * Raio / 2
         Yextra = Raio / 2
@@ -483,6 +486,7 @@ Public Class Form6
 
         myPen = New Pen(ColorTranslator.FromOle((RGB(RI, GI, BI))))
         g.DrawArc(myPen, 0, 0, 2 * Raio, 2 * Raio, 270, 90)
+        myPen.Dispose()
 
         Xextra = 3 * Raio / 2
         Yextra = 3 * Raio / 2
@@ -500,6 +504,7 @@ Public Class Form6
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(RI, GI, BI)))
         g.DrawArc(myPen, 0, 0, 2 * Raio, 2 * Raio, 0, 90)
+        myPen.Dispose()
 
         Xextra = Raio / 2
         Yextra = 3 * Raio / 2
@@ -517,6 +522,8 @@ Public Class Form6
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(RI, GI, BI)))
         g.DrawArc(myPen, 0, 0, 2 * Raio, 2 * Raio, 90, 90)
+        myPen.Dispose()
+        g.Dispose()
 
     End Sub
 

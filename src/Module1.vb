@@ -635,6 +635,8 @@ Module Module1
         g.Clear(Form1.PictureBox1.BackColor)
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         g.DrawEllipse(MyPen, 0, 0, 2 * Raio, 2 * Raio)
+        MyPen.Dispose()
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the outline as four quarter arcs. Each arc is coloured with the shading value at a
@@ -681,6 +683,7 @@ Module Module1
         BR = RR : BG = RG : BB = RB
         MyPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB)), 1)
         g.DrawArc(MyPen, 0, 0, 2 * Raio, 2 * Raio, 180, 90)
+        MyPen.Dispose()
 
         PointX = 3 * Raio / 2
         PointY = Raio / 2
@@ -705,6 +708,7 @@ Module Module1
         ColDark(Index + 1) = System.Drawing.ColorTranslator.FromOle(RGB(AR, AG, AB))
         MyPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB)), 1)
         g.DrawArc(MyPen, 0, 0, 2 * Raio, 2 * Raio, 270, 90)
+        MyPen.Dispose()
 
         PointX = 3 * Raio / 2
         PointY = 3 * Raio / 2
@@ -729,6 +733,7 @@ Module Module1
         ColDark2(Index + 1) = System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB))
         MyPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB)), 1)
         g.DrawArc(MyPen, 0, 0, 2 * Raio, 2 * Raio, 0, 90)
+        MyPen.Dispose()
 
         PointX = Raio / 2
         PointY = 3 * Raio / 2
@@ -750,6 +755,8 @@ Module Module1
         ColDark1(Index + 1) = System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB))
         MyPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(RR, RG, RB)), 1)
         g.DrawArc(MyPen, 0, 0, 2 * Raio, 2 * Raio, 90, 90)
+        MyPen.Dispose()
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' Splits an OLE colour (red in the low byte) into the shared CompR, CompG and CompB. Example:
@@ -773,6 +780,7 @@ Module Module1
 
         g = Graphics.FromImage(ToDrawBit)
         g.DrawImage(BitMapinho(Index), CX, CY)
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' Inverts each channel, so (173, 255, 47) becomes (82, 0, 208). It overwrites CompR, CompG and

@@ -128,10 +128,11 @@ Module App
         Xdo("mousemove " & At.X & " " & At.Y)
     End Sub
 
-    'A new file name in the temporary folder. Pictures are deleted once read: Mono's file dialog
-    'makes thumbnails of the pictures it lists on a thread that fails once the dialog has closed.
+    'A new file name in a folder of the tests' own, where the dialogs then start. Pictures are
+    'deleted once read: Mono's file dialog makes thumbnails of the pictures it lists on a thread
+    'that fails once the dialog has closed.
     Function NewFile(ByVal Extension As String) As String
-        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & Extension)
+        Return IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "WindowsApplication1.Tests")).FullName, Guid.NewGuid.ToString & Extension)
     End Function
 
     'Waits until the program has taken in what the display sent it: Done holds, or ten seconds
