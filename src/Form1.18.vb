@@ -237,9 +237,10 @@ Partial Public Class Form1
         Return New Double() {u(1) * v(2) - u(2) * v(1), u(2) * v(0) - u(0) * v(2), u(0) * v(1) - u(1) * v(0)}
     End Function
 
-    'The angle between two vectors, in degrees.
+    'The angle between two vectors, in degrees. Rounding can put the cosine of parallel vectors
+    'just past 1, so it is held to its range.
     Function Angulo(ByVal u As Double(), ByVal v As Double()) As Double
-        Return Acos(Produto(u, v) / Sqrt(Produto(u, u) * Produto(v, v))) * 180 / PI
+        Return Acos(Max(-1, Min(1, Produto(u, v) / Sqrt(Produto(u, u) * Produto(v, v))))) * 180 / PI
     End Function
 
 End Class

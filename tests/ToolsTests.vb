@@ -172,6 +172,11 @@ Public Class ToolsTests
             Assert.Equal(Expected(i), Ui(Function() MessageText(Result)))
             Assert.Null(Dismiss(Result))
         Next
+        'A planar chain, where rounding puts the cosine just past 1.
+        OpenFile("crotononitrile.pdb")
+        Dim Planar As Form = Answer(Click(Sub() f.ToolStripMenuItem11.PerformClick()), "6 1 2 3")
+        Assert.Equal("Dihedral angle 6 - 1 - 2 - 3: 0°", Ui(Function() MessageText(Planar)))
+        Assert.Null(Dismiss(Planar))
     End Sub
 
     <Fact>
