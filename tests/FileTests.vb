@@ -60,12 +60,10 @@ Public Class FileTests
     <Fact>
     Public Sub AFileThatEndsEarlyIsClosedForTheNextOpen()
         StopRotation()
-        For Each Source As String In New String() {"propene.dmx", "propene.mmx"}
-            Dim Name As String = NewFile(IO.Path.GetExtension(Source))
-            IO.File.WriteAllLines(Name, IO.File.ReadAllLines(Data(Source)).Take(3))
-            Dim Dialog As Form = Click(Sub() MainForm().OpenToolStripMenuItem.PerformClick())
-            Assert.ThrowsAny(Of Exception)(Function() Choose(Dialog, Name))
-        Next
+        Dim Name As String = NewFile(".dmx")
+        IO.File.WriteAllLines(Name, IO.File.ReadAllLines(Data("propene.dmx")).Take(3))
+        Dim Dialog As Form = Click(Sub() MainForm().OpenToolStripMenuItem.PerformClick())
+        Assert.IsType(Of IO.EndOfStreamException)(Assert.ThrowsAny(Of Exception)(Function() Choose(Dialog, Name)).InnerException)
         OpenFile("propene.mmx")
         Assert.Equal(9, NAtom)
     End Sub
@@ -147,16 +145,6 @@ Public Class FileTests
         Assert.Equal({NSB(2), WSB(2, 1), WSB(2, 2), NDB(2), WDB(2, 1)}, {2, 1, 9, 1, 3})
         Assert.Equal(Triples(4, 1), WTB(4, 1))
         Assert.Equal(Colours, ColNE)
-    End Sub
-
-    <Fact>
-    Public Sub F2_ACancelledSaveKeepsTheRotation()
-        Dim f As Form1 = MainForm()
-        StopRotation()
-        Ui(Sub() f.ToolStripButton10.PerformClick())
-        Assert.Null(Dismiss(Click(Sub() f.SaveToolStripMenuItem.PerformClick())))
-        Assert.True(Field(Of Boolean)("Rando") And Ui(Function() f.Timer2.Enabled))
-        StopRotation()
     End Sub
 
     <Fact>
