@@ -53,7 +53,7 @@ Partial Public Class Form1
                     newy = -Math.Sqrt(((y ^ 2) + (x ^ 2)))
                 End If
             End If
-999:        xd(i) = newx + PictureBox1.Width / 2   ' shifting back the x value
+            xd(i) = newx + PictureBox1.Width / 2   ' shifting back the x value
             yd(i) = PictureBox1.Height / 2 - newy ' and the y value to the center of the picture
         Next i
 
@@ -101,7 +101,7 @@ Partial Public Class Form1
                     newz = -Math.Sqrt(((z ^ 2) + (x ^ 2)))
                 End If
             End If
-999:        xd(i) = newx + PictureBox1.Width / 2   ' shifting back the x value
+            xd(i) = newx + PictureBox1.Width / 2   ' shifting back the x value
             zd(i) = PictureBox1.Width / 2 - newz ' and the z value to the center of the picture
         Next i
 
@@ -155,8 +155,6 @@ Partial Public Class Form1
         Next i
 
         DisplayStructure()
-        Exit Sub
-999:
     End Sub
 
     Sub DihAngleMud()
