@@ -129,7 +129,7 @@ Partial Public Class Form1
     End Sub
 
     'Tools > Show Buttons For Rotation, and its hidden twin in Display.
-    Private Sub ShowRotationButtonsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowRotationButtonsToolStripMenuItem.Click, ShowButtonsFoRotationToolStripMenuItem.Click
+    Private Sub ShowRotationButtonsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowRotationButtonsToolStripMenuItem.Click, ShowButtonsForRotationToolStripMenuItem.Click
         Dim Mostrar As Boolean = Not ToolStripButton4.Visible
         ToolStripButton4.Visible = Mostrar
         ToolStripButton5.Visible = Mostrar

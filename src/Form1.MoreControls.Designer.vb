@@ -32,7 +32,7 @@ Partial Class Form1
     Friend WithEvents ToolStripButton12 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton13 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents ToolStripComboBox1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents BondWidthToolStripSplitButton As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents IncreaseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DecreaseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DefaultValue10ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -48,7 +48,7 @@ Partial Class Form1
     Friend WithEvents ToolStripButton21 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton22 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents AtomSizeToolStripSplitButton As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents IncreaseAtomSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DecreaseAtomSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DefaultValue13ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

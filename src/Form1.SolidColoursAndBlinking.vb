@@ -45,7 +45,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
         AjustarJanela()
         WheelZoomFac = 0
-        ToolStripButton26.Text = "100 %"
+        ZoomToolStripComboBox.Text = "100 %"
         DisplayStructure()
     End Sub
 
@@ -116,7 +116,7 @@ Partial Public Class Form1
         DisplayStructure()
     End Sub
 
-    Private Sub PeriodocTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PeriodocTableToolStripMenuItem.Click
+    Private Sub PeriodicTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PeriodicTableToolStripMenuItem.Click
         Form6.Show()
     End Sub
 

@@ -44,11 +44,11 @@ Partial Public Class Form1
         xd(0) = 0
         DisplayStructure()
     End Sub
-    Private Sub ToolStripButton26_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton26.DropDownClosed
+    Private Sub ZoomToolStripComboBox_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZoomToolStripComboBox.DropDownClosed
         Dim ZoomFactor As Single
         My.Application.DoEvents()
         ' Val reads only the leading number, so "150 %" gives 1.5.
-        ZoomFactor = Val(ToolStripButton26.SelectedItem) / 100
+        ZoomFactor = Val(ZoomToolStripComboBox.SelectedItem) / 100
         Zoom(ZoomFactor)
     End Sub
     Private Sub PictureBox1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.LostFocus
@@ -96,7 +96,7 @@ Partial Public Class Form1
     Private Sub PictureBox1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseWheel
         Dim ZoomFactor As Single
         'definição do menor tamanho (ordem de grandeza) que o zoom pode chegar
-        If e.Delta < 0 And Val(ToolStripButton26.Text) <= 10 Then Exit Sub  'define que não pode fazer zoom no mouse wheel depois de chegar no menor valor
+        If e.Delta < 0 And Val(ZoomToolStripComboBox.Text) <= 10 Then Exit Sub  'define que não pode fazer zoom no mouse wheel depois de chegar no menor valor
         ' One wheel notch reports a Delta of 120, so this counts notches; the count restarts at 0
         ' when the picture box loses focus.
         WheelZoomFac = WheelZoomFac + e.Delta / 120
@@ -106,7 +106,7 @@ Partial Public Class Form1
         ' 10 % or less.
         ZoomFactor = 1 + WheelZoomFac * 0.05     '%5 por clique da roda do mouse
         Zoom(ZoomFactor)
-        ToolStripButton26.Text = ((1 + WheelZoomFac * 0.05) * 100 & " %")
+        ZoomToolStripComboBox.Text = ((1 + WheelZoomFac * 0.05) * 100 & " %")
     End Sub
     Private Sub ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem.Click
         If FromPDB = True Then
@@ -271,7 +271,7 @@ Partial Public Class Form1
         Rando = Randotemp
 
     End Sub
-    Private Sub ToolStripButton26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton26.Click
+    Private Sub ZoomToolStripComboBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomToolStripComboBox.Click
     End Sub
     Private Sub ToolStripMenuItem2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim RandoSalva As Boolean

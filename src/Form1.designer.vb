@@ -42,7 +42,7 @@ Partial Class Form1
         Me.SaveHighResolutionPictureToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.OpenToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CopyPictureToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CopyHighResolution300DpiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DisplayToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -60,8 +60,8 @@ Partial Class Form1
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
         Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator
-        Me.ShowButtonsFoRotationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.WindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ShowButtonsForRotationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem11 = New System.Windows.Forms.ToolStripMenuItem
         Me.ColorizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -69,7 +69,7 @@ Partial Class Form1
         Me.MoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowRotationButtonsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.PeriodocTableToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.PeriodicTableToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem9 = New System.Windows.Forms.ToolStripMenuItem
         Me.ExtraGlossOnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExtraGloss2ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -109,7 +109,7 @@ Partial Class Form1
         Me.ToolStripButton12 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButton13 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
-        Me.ToolStripComboBox1 = New System.Windows.Forms.ToolStripSplitButton
+        Me.BondWidthToolStripSplitButton = New System.Windows.Forms.ToolStripSplitButton
         Me.IncreaseToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.DecreaseToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.DefaultValue10ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -127,7 +127,7 @@ Partial Class Form1
         Me.ToolStripButton18 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButton19 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripLabel2 = New System.Windows.Forms.ToolStripLabel
-        Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripSplitButton
+        Me.AtomSizeToolStripSplitButton = New System.Windows.Forms.ToolStripSplitButton
         Me.IncreaseAtomSizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DecreaseAtomSizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DefaultValue13ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -136,8 +136,8 @@ Partial Class Form1
         Me.ToolStripButton20 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButton21 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButton22 = New System.Windows.Forms.ToolStripButton
-        Me.ToolStripButton25 = New System.Windows.Forms.ToolStripLabel
-        Me.ToolStripButton26 = New System.Windows.Forms.ToolStripComboBox
+        Me.ZoomToolStripLabel = New System.Windows.Forms.ToolStripLabel
+        Me.ZoomToolStripComboBox = New System.Windows.Forms.ToolStripComboBox
         Me.ToolStripButton27 = New System.Windows.Forms.ToolStripButton
         Me.Label8 = New System.Windows.Forms.Label
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
@@ -406,7 +406,7 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.OpenToolStripMenuItem1, Me.DisplayToolStripMenuItem, Me.WindowToolStripMenuItem, Me.ToolStripMenuItem9, Me.ToolStripMenuItem5, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.DisplayToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.ToolStripMenuItem9, Me.ToolStripMenuItem5, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1702, 24)
@@ -478,12 +478,12 @@ Partial Class Form1
         Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(370, 22)
         Me.ExitToolStripMenuItem.Text = "Exit"
         '
-        'OpenToolStripMenuItem1
+        'EditToolStripMenuItem
         '
-        Me.OpenToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyPictureToolStripMenuItem, Me.CopyHighResolution300DpiToolStripMenuItem})
-        Me.OpenToolStripMenuItem1.Name = "OpenToolStripMenuItem1"
-        Me.OpenToolStripMenuItem1.Size = New System.Drawing.Size(39, 20)
-        Me.OpenToolStripMenuItem1.Text = "Edit"
+        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyPictureToolStripMenuItem, Me.CopyHighResolution300DpiToolStripMenuItem})
+        Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
+        Me.EditToolStripMenuItem.Size = New System.Drawing.Size(39, 20)
+        Me.EditToolStripMenuItem.Text = "Edit"
         '
         'CopyPictureToolStripMenuItem
         '
@@ -499,7 +499,7 @@ Partial Class Form1
         '
         'DisplayToolStripMenuItem
         '
-        Me.DisplayToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BondsOnlyToolStripMenuItem, Me.ShowAtomsToolStripMenuItem, Me.ToolStripMenuItem1, Me.NumbersAndBondsToolStripMenuItem, Me.SymbolsAndBondsToolStripMenuItem1, Me.ToolStripSeparator4, Me.ShowAtomNumbersInAdditionToolStripMenuItem, Me.ToolStripSeparator5, Me.ToolStripMenuItem3, Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem, Me.ToolStripMenuItem4, Me.ShowButtonsFoRotationToolStripMenuItem})
+        Me.DisplayToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BondsOnlyToolStripMenuItem, Me.ShowAtomsToolStripMenuItem, Me.ToolStripMenuItem1, Me.NumbersAndBondsToolStripMenuItem, Me.SymbolsAndBondsToolStripMenuItem1, Me.ToolStripSeparator4, Me.ShowAtomNumbersInAdditionToolStripMenuItem, Me.ToolStripSeparator5, Me.ToolStripMenuItem3, Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem, Me.ToolStripMenuItem4, Me.ShowButtonsForRotationToolStripMenuItem})
         Me.DisplayToolStripMenuItem.Name = "DisplayToolStripMenuItem"
         Me.DisplayToolStripMenuItem.Size = New System.Drawing.Size(57, 20)
         Me.DisplayToolStripMenuItem.Text = "Display"
@@ -592,19 +592,19 @@ Partial Class Form1
         Me.ToolStripMenuItem4.Size = New System.Drawing.Size(331, 6)
         Me.ToolStripMenuItem4.Visible = False
         '
-        'ShowButtonsFoRotationToolStripMenuItem
+        'ShowButtonsForRotationToolStripMenuItem
         '
-        Me.ShowButtonsFoRotationToolStripMenuItem.Name = "ShowButtonsFoRotationToolStripMenuItem"
-        Me.ShowButtonsFoRotationToolStripMenuItem.Size = New System.Drawing.Size(334, 22)
-        Me.ShowButtonsFoRotationToolStripMenuItem.Text = "Show Buttons for Rotation"
-        Me.ShowButtonsFoRotationToolStripMenuItem.Visible = False
+        Me.ShowButtonsForRotationToolStripMenuItem.Name = "ShowButtonsForRotationToolStripMenuItem"
+        Me.ShowButtonsForRotationToolStripMenuItem.Size = New System.Drawing.Size(334, 22)
+        Me.ShowButtonsForRotationToolStripMenuItem.Text = "Show Buttons for Rotation"
+        Me.ShowButtonsForRotationToolStripMenuItem.Visible = False
         '
-        'WindowToolStripMenuItem
+        'ToolsToolStripMenuItem
         '
-        Me.WindowToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem, Me.ToolStripMenuItem11, Me.ColorizeToolStripMenuItem, Me.AlignToolStripMenuItem, Me.MoveToolStripMenuItem, Me.ShowRotationButtonsToolStripMenuItem, Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1, Me.PeriodocTableToolStripMenuItem})
-        Me.WindowToolStripMenuItem.Name = "WindowToolStripMenuItem"
-        Me.WindowToolStripMenuItem.Size = New System.Drawing.Size(48, 20)
-        Me.WindowToolStripMenuItem.Text = "Tools"
+        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem, Me.ToolStripMenuItem11, Me.ColorizeToolStripMenuItem, Me.AlignToolStripMenuItem, Me.MoveToolStripMenuItem, Me.ShowRotationButtonsToolStripMenuItem, Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1, Me.PeriodicTableToolStripMenuItem})
+        Me.ToolsToolStripMenuItem.Name = "ToolsToolStripMenuItem"
+        Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(48, 20)
+        Me.ToolsToolStripMenuItem.Text = "Tools"
         '
         'ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem
         '
@@ -648,12 +648,12 @@ Partial Class Form1
         Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1.Size = New System.Drawing.Size(334, 22)
         Me.ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1.Text = "Choose Individual Atoms to be Marked (Blinking)"
         '
-        'PeriodocTableToolStripMenuItem
+        'PeriodicTableToolStripMenuItem
         '
-        Me.PeriodocTableToolStripMenuItem.Name = "PeriodocTableToolStripMenuItem"
-        Me.PeriodocTableToolStripMenuItem.Size = New System.Drawing.Size(334, 22)
-        Me.PeriodocTableToolStripMenuItem.Text = "Periodic Table"
-        Me.PeriodocTableToolStripMenuItem.Visible = False
+        Me.PeriodicTableToolStripMenuItem.Name = "PeriodicTableToolStripMenuItem"
+        Me.PeriodicTableToolStripMenuItem.Size = New System.Drawing.Size(334, 22)
+        Me.PeriodicTableToolStripMenuItem.Text = "Periodic Table"
+        Me.PeriodicTableToolStripMenuItem.Visible = False
         '
         'ToolStripMenuItem9
         '
@@ -750,7 +750,7 @@ Partial Class Form1
         'ToolStrip1
         '
         Me.ToolStrip1.AutoSize = False
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripButton, Me.toolStripSeparator1, Me.CopyToolStripButton, Me.ToolStripSeparator2, Me.ToolStripSeparator3, Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripSeparator14, Me.ToolStripButton4, Me.ToolStripButton5, Me.ToolStripSeparator9, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripSeparator10, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton10, Me.ToolStripSeparator15, Me.ToolStripButton11, Me.ToolStripSeparator16, Me.ToolStripButton12, Me.ToolStripButton13, Me.ToolStripLabel1, Me.ToolStripComboBox1, Me.ToolStripSeparator20, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripButton23, Me.ToolStripSeparator21, Me.ToolStripButton16, Me.ToolStripButton17, Me.ToolStripButton24, Me.ToolStripSeparator6, Me.ToolStripButton18, Me.ToolStripButton19, Me.ToolStripLabel2, Me.ToolStripDropDownButton1, Me.ToolStripButton20, Me.ToolStripButton21, Me.ToolStripButton22, Me.ToolStripButton25, Me.ToolStripButton26, Me.ToolStripButton27})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripButton, Me.toolStripSeparator1, Me.CopyToolStripButton, Me.ToolStripSeparator2, Me.ToolStripSeparator3, Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripSeparator14, Me.ToolStripButton4, Me.ToolStripButton5, Me.ToolStripSeparator9, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripSeparator10, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton10, Me.ToolStripSeparator15, Me.ToolStripButton11, Me.ToolStripSeparator16, Me.ToolStripButton12, Me.ToolStripButton13, Me.ToolStripLabel1, Me.BondWidthToolStripSplitButton, Me.ToolStripSeparator20, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripButton23, Me.ToolStripSeparator21, Me.ToolStripButton16, Me.ToolStripButton17, Me.ToolStripButton24, Me.ToolStripSeparator6, Me.ToolStripButton18, Me.ToolStripButton19, Me.ToolStripLabel2, Me.AtomSizeToolStripSplitButton, Me.ToolStripButton20, Me.ToolStripButton21, Me.ToolStripButton22, Me.ZoomToolStripLabel, Me.ZoomToolStripComboBox, Me.ToolStripButton27})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1702, 36)
@@ -971,11 +971,11 @@ Partial Class Form1
         Me.ToolStripLabel1.Size = New System.Drawing.Size(88, 33)
         Me.ToolStripLabel1.Text = "Bond Width: 10"
         '
-        'ToolStripComboBox1
+        'BondWidthToolStripSplitButton
         '
-        Me.ToolStripComboBox1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IncreaseToolStripMenuItem1, Me.DecreaseToolStripMenuItem1, Me.DefaultValue10ToolStripMenuItem, Me.TypeAValueBetween3And50ToolStripMenuItem})
-        Me.ToolStripComboBox1.Name = "ToolStripComboBox1"
-        Me.ToolStripComboBox1.Size = New System.Drawing.Size(16, 33)
+        Me.BondWidthToolStripSplitButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IncreaseToolStripMenuItem1, Me.DecreaseToolStripMenuItem1, Me.DefaultValue10ToolStripMenuItem, Me.TypeAValueBetween3And50ToolStripMenuItem})
+        Me.BondWidthToolStripSplitButton.Name = "BondWidthToolStripSplitButton"
+        Me.BondWidthToolStripSplitButton.Size = New System.Drawing.Size(16, 33)
         '
         'IncreaseToolStripMenuItem1
         '
@@ -1125,15 +1125,15 @@ Partial Class Form1
         Me.ToolStripLabel2.Size = New System.Drawing.Size(80, 33)
         Me.ToolStripLabel2.ToolTipText = "Relative Atom Size"
         '
-        'ToolStripDropDownButton1
+        'AtomSizeToolStripSplitButton
         '
-        Me.ToolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.None
-        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IncreaseAtomSizeToolStripMenuItem, Me.DecreaseAtomSizeToolStripMenuItem, Me.DefaultValue13ToolStripMenuItem, Me.TypeAValueToolStripMenuItem})
-        Me.ToolStripDropDownButton1.Image = CType(resources.GetObject("ToolStripDropDownButton1.Image"), System.Drawing.Image)
-        Me.ToolStripDropDownButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
-        Me.ToolStripDropDownButton1.Size = New System.Drawing.Size(16, 33)
-        Me.ToolStripDropDownButton1.Text = "ToolStripDropDownButton1"
+        Me.AtomSizeToolStripSplitButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.None
+        Me.AtomSizeToolStripSplitButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IncreaseAtomSizeToolStripMenuItem, Me.DecreaseAtomSizeToolStripMenuItem, Me.DefaultValue13ToolStripMenuItem, Me.TypeAValueToolStripMenuItem})
+        Me.AtomSizeToolStripSplitButton.Image = CType(resources.GetObject("AtomSizeToolStripSplitButton.Image"), System.Drawing.Image)
+        Me.AtomSizeToolStripSplitButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AtomSizeToolStripSplitButton.Name = "AtomSizeToolStripSplitButton"
+        Me.AtomSizeToolStripSplitButton.Size = New System.Drawing.Size(16, 33)
+        Me.AtomSizeToolStripSplitButton.Text = "ToolStripDropDownButton1"
         '
         'IncreaseAtomSizeToolStripMenuItem
         '
@@ -1201,21 +1201,21 @@ Partial Class Form1
         Me.ToolStripButton22.Text = "ToolStripButton22"
         Me.ToolStripButton22.ToolTipText = "Solid Color"
         '
-        'ToolStripButton25
+        'ZoomToolStripLabel
         '
-        Me.ToolStripButton25.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.ToolStripButton25.Image = CType(resources.GetObject("ToolStripButton25.Image"), System.Drawing.Image)
-        Me.ToolStripButton25.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButton25.Name = "ToolStripButton25"
-        Me.ToolStripButton25.Size = New System.Drawing.Size(42, 33)
-        Me.ToolStripButton25.Text = "Zoom:"
+        Me.ZoomToolStripLabel.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ZoomToolStripLabel.Image = CType(resources.GetObject("ZoomToolStripLabel.Image"), System.Drawing.Image)
+        Me.ZoomToolStripLabel.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ZoomToolStripLabel.Name = "ZoomToolStripLabel"
+        Me.ZoomToolStripLabel.Size = New System.Drawing.Size(42, 33)
+        Me.ZoomToolStripLabel.Text = "Zoom:"
         '
-        'ToolStripButton26
+        'ZoomToolStripComboBox
         '
-        Me.ToolStripButton26.Items.AddRange(New Object() {"50 %", "70 %", "80 %", "90 %", "95 %", "100 %", "105 %", "110 %", "120 %", "150 %", "200 %"})
-        Me.ToolStripButton26.Name = "ToolStripButton26"
-        Me.ToolStripButton26.Size = New System.Drawing.Size(75, 36)
-        Me.ToolStripButton26.Text = "100 %"
+        Me.ZoomToolStripComboBox.Items.AddRange(New Object() {"50 %", "70 %", "80 %", "90 %", "95 %", "100 %", "105 %", "110 %", "120 %", "150 %", "200 %"})
+        Me.ZoomToolStripComboBox.Name = "ZoomToolStripComboBox"
+        Me.ZoomToolStripComboBox.Size = New System.Drawing.Size(75, 36)
+        Me.ZoomToolStripComboBox.Text = "100 %"
         '
         'ToolStripButton27
         '

@@ -44,7 +44,7 @@ Partial Class Form1
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents OpenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
@@ -63,7 +63,7 @@ Partial Class Form1
     Friend WithEvents ShowAtomsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NumbersAndBondsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SymbolsAndBondsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ShowAtomNumbersInAdditionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -102,12 +102,8 @@ Partial Class Form1
     Friend WithEvents ToolStripButton24 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    ''' <summary>
-    ''' This field holds a ToolStripLabel and the next one a ToolStripComboBox, whatever their names
-    ''' say. Casting either to ToolStripButton fails at run time.
-    ''' </summary>
-    Friend WithEvents ToolStripButton25 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents ToolStripButton26 As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ZoomToolStripLabel As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ZoomToolStripComboBox As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents ShowDihedralAnglesAndSubstituentsTablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -125,7 +121,7 @@ Partial Class Form1
     ''' DropDownItems property.
     ''' </summary>
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ShowButtonsFoRotationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowButtonsForRotationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -143,7 +139,7 @@ Partial Class Form1
     Friend WithEvents MoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ShowRotationButtonsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChooseIndividualAtomsToBeMarkedBlinkingToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PeriodocTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PeriodicTableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label

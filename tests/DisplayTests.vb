@@ -125,15 +125,15 @@ Public Class DisplayTests
         Ui(Sub() f.ToolStripButton11.PerformClick())
         Dim Fitted As Single = Field(Of Single)("MultXYZ")
         Ui(Sub()
-               f.ToolStripButton26.SelectedItem = "200 %"
-               f.ToolStripButton26.ComboBox.DroppedDown = True
-               f.ToolStripButton26.ComboBox.DroppedDown = False
+               f.ZoomToolStripComboBox.SelectedItem = "200 %"
+               f.ZoomToolStripComboBox.ComboBox.DroppedDown = True
+               f.ZoomToolStripComboBox.ComboBox.DroppedDown = False
            End Sub)
         Assert.Equal(2 * Fitted, Field(Of Single)("MultXYZ"), 3)
         Ui(Sub() f.ToolStripButton11.PerformClick())
         MoveOver(100, 100)
         Xdo("click 4")
-        Assert.True(Eventually(Function() Ui(Function() f.ToolStripButton26.Text) = "105 %"))
+        Assert.True(Eventually(Function() Ui(Function() f.ZoomToolStripComboBox.Text) = "105 %"))
         Assert.Equal(1.05 * Fitted, Field(Of Single)("MultXYZ"), 3)
         Ui(Sub() f.ToolStripButton11.PerformClick())
     End Sub

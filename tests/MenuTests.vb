@@ -87,8 +87,8 @@ Public Class MenuTests
     Public Sub T8_PeriodicTableShowsFormSixAndItsTools()
         Dim f As Form1 = MainForm()
         Ui(Sub()
-               f.PeriodocTableToolStripMenuItem.Visible = True
-               f.PeriodocTableToolStripMenuItem.PerformClick()
+               f.PeriodicTableToolStripMenuItem.Visible = True
+               f.PeriodicTableToolStripMenuItem.PerformClick()
            End Sub)
         Dim Table As Form6 = Ui(Function() MyProject.Forms.Form6)
         Assert.True(Ui(Function() Table.Visible))
@@ -120,7 +120,7 @@ Public Class MenuTests
         Assert.False(SamePicture(Spheres, Ui(Function() CType(Table.PictureBox1.Image.Clone(), Bitmap))))
         Ui(Sub()
                Table.Close()
-               f.PeriodocTableToolStripMenuItem.Visible = False
+               f.PeriodicTableToolStripMenuItem.Visible = False
            End Sub)
     End Sub
 

@@ -72,12 +72,12 @@ Public Class StartAndToolbarTests
         Dim Fitted As Single = Field(Of Single)("MultXYZ")
         Ui(Sub()
                f.Zoom(2)
-               f.ToolStripButton26.Text = "200 %"
+               f.ZoomToolStripComboBox.Text = "200 %"
            End Sub)
         Assert.Equal(2 * Fitted, Field(Of Single)("MultXYZ"), 3)
         Ui(Sub() f.ToolStripButton11.PerformClick())
         Assert.Equal(Fitted, Field(Of Single)("MultXYZ"), 3)
-        Assert.Equal("100 %", Ui(Function() f.ToolStripButton26.Text))
+        Assert.Equal("100 %", Ui(Function() f.ZoomToolStripComboBox.Text))
         Dim xd As Single() = Field(Of Single())("xd")
         Dim DispAdd As Single() = Field(Of Single())("DispAdd")
         Assert.Equal(xc(1) * Fitted + DispAdd(1), xd(1), 2)

@@ -119,7 +119,7 @@ Public Class ToolsTests
         Xdo("mouseup 1")
         Assert.True(Eventually(Function() Field(Of Boolean)("Rando") And Ui(Function() f.Timer2.Enabled And Not f.Timer4.Enabled)))
         StopRotation()
-        Ui(Sub() f.ShowButtonsFoRotationToolStripMenuItem.PerformClick())
+        Ui(Sub() f.ShowButtonsForRotationToolStripMenuItem.PerformClick())
         Assert.False(Ui(Function() f.ToolStripButton4.Visible))
     End Sub
 
