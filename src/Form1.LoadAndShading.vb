@@ -159,8 +159,8 @@ Partial Public Class Form1
         ToolStripLabel2.Text = Int(13) ' ângulo ciclopentanona
 
         'Distâncias para Pares de eléctrões duplas e triplas
-        DistSepDupla = 8
-        DistSepTripla = 14
+        DistSepDupla = DistSepDuplaDefault
+        DistSepTripla = DistSepTriplaDefault
 
     End Sub
     ''' <summary>

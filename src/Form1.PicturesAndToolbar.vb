@@ -463,7 +463,7 @@ Partial Public Class Form1
 
     Private Sub DefaultValue13ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultValue13ToolStripMenuItem.Click
         Dim i As Integer
-        AtSizMult = 0.13
+        AtSizMult = AtSizMultDefault
         ToolStripLabel2.Text = Int(AtSizMult * 100)
         DesenhaAtSombrBase()
         For i = 1 To NAtom
@@ -500,7 +500,7 @@ Partial Public Class Form1
     ''' DisplayStructure.
     ''' </summary>
     Private Sub ToolStripButton23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton23.Click
-        DistSepDupla = 8
+        DistSepDupla = DistSepDuplaDefault
     End Sub
 
     ''' <summary>
@@ -508,7 +508,7 @@ Partial Public Class Form1
     ''' DisplayStructure.
     ''' </summary>
     Private Sub ToolStripButton24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton24.Click
-        DistSepTripla = 14
+        DistSepTripla = DistSepTriplaDefault
     End Sub
 
     Private Sub ToolStripButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton14.Click

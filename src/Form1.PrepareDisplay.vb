@@ -24,7 +24,7 @@ Partial Public Class Form1
 
         ' A multiplier of zero counts as unset and falls back to 0.13.
         If AtSizMult = 0 Then
-            AtSizMult = 0.13
+            AtSizMult = AtSizMultDefault
         End If
 
         ' Each bound starts past the other end of any coordinate, so the first atom replaces it.
@@ -204,7 +204,7 @@ FAZNOVAMENTE:
     Public Sub PrepDispStrucPDB()
 
         If AtSizMult = 0 Then
-            AtSizMult = 0.13
+            AtSizMult = AtSizMultDefault
         End If
 
         xmax = -1.0E+30 : ymax = -1.0E+30 : zmax = -1.0E+30

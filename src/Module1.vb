@@ -46,10 +46,9 @@ Module Module1
     Public Rad() As Integer, RadHR() As Integer, Sy() As String, RadOrig() As Integer, MyClipBitmap As Bitmap, MainBitmap As Bitmap, CpyHRBitmap As Bitmap, DistSepDupla, DistSepTripla As Integer
     Public Const DistSepDuplaDefault As Integer = 8, DistSepTriplaDefault As Integer = 14
     ''' <summary>
-    ''' RadW, SymbW and CorDoEl are indexed by atomic number. AtSizMult starts at the same 0.13 as
-    ''' AtSizMultDefault.
+    ''' RadW, SymbW and CorDoEl are indexed by atomic number.
     ''' </summary>
-    Public AtSizMult As Single = 0.13, xc(), yc(), zc() As Single, NAtom As Integer, RadW(0 To 111) As Short, SymbW(0 To 111) As String
+    Public AtSizMult As Single = AtSizMultDefault, xc(), yc(), zc() As Single, NAtom As Integer, RadW(0 To 111) As Short, SymbW(0 To 111) As String
     Public MudouCorH As Boolean, hPenCz, hPenCzHR As Pen, CorDoEl(0 To 111) As CorDoElem
     Public Structure CorDoElem
         Dim R, G, B As Short
