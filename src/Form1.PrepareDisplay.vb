@@ -1,9 +1,4 @@
 Imports System.Math
-Imports Microsoft.VisualBasic.FileIO
-Imports System.IO.Directory
-Imports System.IO.File
-Imports System.Drawing.Graphics
-Imports System.Convert
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

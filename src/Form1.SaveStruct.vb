@@ -1,9 +1,5 @@
-Imports System
-Imports System.Windows
-Imports System.Windows.Forms
 Imports System.Drawing.Drawing2D
 Imports System.Math
-Imports Microsoft
 
 
 Partial Public Class Form1

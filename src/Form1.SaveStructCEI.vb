@@ -1,7 +1,3 @@
-Imports System.Convert
-Imports System.Drawing.Imaging
-Imports System.Drawing.Graphics
-Imports System.IO
 
 
 Partial Public Class Form1

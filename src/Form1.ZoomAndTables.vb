@@ -1,13 +1,4 @@
-Imports System.IO.FileStream
-Imports System.IO.StreamReader
-Imports System.IO.StreamWriter
-Imports System.IO.File
 Imports System.Math
-Imports Microsoft
-Imports System.Environment
-Imports System.IO.Path
-Imports System.IO.Directory
-Imports System.Drawing.Bitmap
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
