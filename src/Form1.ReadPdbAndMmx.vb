@@ -1,9 +1,3 @@
-' ======================================
-' Parts of Class Form1 (Name Space = WindowsApplication1)
-'    Load checked .mmx (translated) data files
-'    Reconcile checked data arrays
-' ======================================
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
